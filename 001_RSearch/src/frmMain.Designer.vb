@@ -698,7 +698,6 @@ Partial Class frmMain
         Me.AxFvxVideo1.Enabled = True
         Me.AxFvxVideo1.Location = New System.Drawing.Point(196, 604)
         Me.AxFvxVideo1.Name = "AxFvxVideo1"
-        Me.AxFvxVideo1.OcxState = CType(resources.GetObject("AxFvxVideo1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxVideo1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxVideo1.TabIndex = 7
         '
@@ -707,7 +706,6 @@ Partial Class frmMain
         Me.AxFvxROI1.Enabled = True
         Me.AxFvxROI1.Location = New System.Drawing.Point(317, 604)
         Me.AxFvxROI1.Name = "AxFvxROI1"
-        Me.AxFvxROI1.OcxState = CType(resources.GetObject("AxFvxROI1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxROI1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxROI1.TabIndex = 6
         '
@@ -716,7 +714,6 @@ Partial Class frmMain
         Me.AxFvxPerformanceCounter1.Enabled = True
         Me.AxFvxPerformanceCounter1.Location = New System.Drawing.Point(272, 604)
         Me.AxFvxPerformanceCounter1.Name = "AxFvxPerformanceCounter1"
-        Me.AxFvxPerformanceCounter1.OcxState = CType(resources.GetObject("AxFvxPerformanceCounter1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxPerformanceCounter1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxPerformanceCounter1.TabIndex = 5
         '
@@ -725,7 +722,6 @@ Partial Class frmMain
         Me.AxFvxPattern1.Enabled = True
         Me.AxFvxPattern1.Location = New System.Drawing.Point(234, 604)
         Me.AxFvxPattern1.Name = "AxFvxPattern1"
-        Me.AxFvxPattern1.OcxState = CType(resources.GetObject("AxFvxPattern1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxPattern1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxPattern1.TabIndex = 4
         '
@@ -734,7 +730,6 @@ Partial Class frmMain
         Me.AxFvxImage1.Enabled = True
         Me.AxFvxImage1.Location = New System.Drawing.Point(431, 604)
         Me.AxFvxImage1.Name = "AxFvxImage1"
-        Me.AxFvxImage1.OcxState = CType(resources.GetObject("AxFvxImage1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxImage1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxImage1.TabIndex = 3
         '
@@ -743,7 +738,6 @@ Partial Class frmMain
         Me.AxFvxFormRotator1.Enabled = True
         Me.AxFvxFormRotator1.Location = New System.Drawing.Point(394, 604)
         Me.AxFvxFormRotator1.Name = "AxFvxFormRotator1"
-        Me.AxFvxFormRotator1.OcxState = CType(resources.GetObject("AxFvxFormRotator1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxFormRotator1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxFormRotator1.TabIndex = 2
         '
@@ -752,7 +746,6 @@ Partial Class frmMain
         Me.AxFvxFileAccess1.Enabled = True
         Me.AxFvxFileAccess1.Location = New System.Drawing.Point(356, 604)
         Me.AxFvxFileAccess1.Name = "AxFvxFileAccess1"
-        Me.AxFvxFileAccess1.OcxState = CType(resources.GetObject("AxFvxFileAccess1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxFileAccess1.Size = New System.Drawing.Size(32, 32)
         Me.AxFvxFileAccess1.TabIndex = 1
         '
@@ -761,7 +754,6 @@ Partial Class frmMain
         Me.AxFvxDisplayEx1.Enabled = True
         Me.AxFvxDisplayEx1.Location = New System.Drawing.Point(234, 12)
         Me.AxFvxDisplayEx1.Name = "AxFvxDisplayEx1"
-        Me.AxFvxDisplayEx1.OcxState = CType(resources.GetObject("AxFvxDisplayEx1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxDisplayEx1.Size = New System.Drawing.Size(529, 497)
         Me.AxFvxDisplayEx1.TabIndex = 0
         '

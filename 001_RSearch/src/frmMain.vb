@@ -525,7 +525,7 @@ InitDisplay:
             Exit Function
         Else
             AxFvxFormRotator1.MatchFull = intWork1
-            AxFvxFormRotator1.MatchRate = intWork2
+            AxFvxFormRotator1.MatchZero = intWork2
         End If
 
         'コントラストしきい値

@@ -84,7 +84,6 @@ Partial Class frmPtnDisp
         Me.AxFvxDisplayEx1.Enabled = True
         Me.AxFvxDisplayEx1.Location = New System.Drawing.Point(71, 60)
         Me.AxFvxDisplayEx1.Name = "AxFvxDisplayEx1"
-        Me.AxFvxDisplayEx1.OcxState = CType(resources.GetObject("AxFvxDisplayEx1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxFvxDisplayEx1.Size = New System.Drawing.Size(177, 169)
         Me.AxFvxDisplayEx1.TabIndex = 1
         '

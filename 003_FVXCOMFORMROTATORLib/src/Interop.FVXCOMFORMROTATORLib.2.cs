@@ -37,6 +37,8 @@ namespace FVXCOMFORMROTATORLib
         void SetDetailedFlag([In] FORMROTATOR_FLAG_SWITCH Flag);
         [DispId(0x6d)]
         FORMROTATOR_FLAG_SWITCH GetDetailedFlag();
+        [DispId(201)]
+        int AssemblyNum { get; set; }
     }
 
     /// <summary>
@@ -64,5 +66,29 @@ namespace FVXCOMFORMROTATORLib
     {
         OFF_TYPE = 0,
         ON_TYPE = 1,
+    }
+
+    /// <summary>
+    /// Mark colour, in the order of frmMain's colour list.
+    /// </summary>
+    public enum COLOR_PARAMETER_TYPE
+    {
+        BLACK_TYPE = 0,
+        WHITE_TYPE = 1,
+        AUTO_TYPE = 2,
+    }
+
+    public enum FORMROTATOR_FLAG_SWITCH
+    {
+        FL_SW_OFF = 0,
+        FL_SW_ON = 1,
+    }
+
+    /// <summary>
+    /// The control's event interface; the wrapper connects to it but uses no events.
+    /// </summary>
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    public interface _IFvxFormRotatorEvents
+    {
     }
 }
