@@ -33,9 +33,10 @@ Friend NotInheritable Class Ui
     End Function
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
-        handled.RemoveWhere(Function(f) Not f.Visible)
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
+                ' A dialog object that is shown again, such as a file dialog, is answered again.
+                AddHandler f.VisibleChanged, Sub() If Not f.Visible Then handled.Remove(f)
                 Dim text = TryCast(Field(f, "msgbox_text"), String)
                 If answers.Count = 0 Then
                     Messages.Add("unexpected " & f.Text & ": " & text)
