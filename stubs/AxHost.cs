@@ -36,6 +36,8 @@ namespace System.Windows.Forms
                 throw new COMException("Class not registered: " + clsid.ToString("B"), unchecked((int)0x80040154));
             }
             ocx = Activator.CreateInstance(type);
+            // An object without a window of its own is invisible at run time, as such ActiveX controls are.
+            Visible = ocx is Control;
             AttachInterfaces();
             CreateSink();
         }

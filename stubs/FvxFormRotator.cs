@@ -1,6 +1,7 @@
 // Stand-in for the vision library's shape search control: the COM class behind CLSID
 // 7049204E-DCF0-11D5-8E38-00024404787B, which AxFvxFormRotator (002) creates through the AxHost
-// stand-in and drives through IFvxFormRotator3. Its settings are kept and read back.
+// stand-in and drives through IFvxFormRotator3. Its settings are kept and read back; the search
+// itself is in FormSearch.cs.
 using System;
 using System.Runtime.InteropServices;
 using FVDATASLib;
@@ -87,31 +88,6 @@ namespace FVXCOMFORMROTATORLib
         {
             errorCode = code;
             throw new COMException(message, code);
-        }
-
-        public void SetPattern(object pIFvxPattern)
-        {
-            throw new NotImplementedException();
-        }
-
-        public void Execute(object pIFvxImage, out int nCount)
-        {
-            throw new NotImplementedException();
-        }
-
-        public void GetResult(int nIndexNo, object pIFvResult)
-        {
-            throw new NotImplementedException();
-        }
-
-        public void GetDetailedEdge(object pPoints)
-        {
-            throw new NotImplementedException();
-        }
-
-        public void GetMatchingEdge(object pPoints)
-        {
-            throw new NotImplementedException();
         }
     }
 }

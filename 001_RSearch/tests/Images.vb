@@ -1,9 +1,13 @@
 ''' <summary>Writes the BMP files that the tests load, and reads pixels back.</summary>
 Friend Module Images
+    ''' <summary>
+    ''' A path in the tests' folder. Images are named .dib: a file dialog that lists .bmp files
+    ''' draws their thumbnails on a thread that Mono's dialog can deadlock with when it closes.
+    ''' </summary>
     Public Function TempPath(name As String) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "rsearch-tests")
         Directory.CreateDirectory(folder)
-        Return Path.Combine(folder, name)
+        Return Path.Combine(folder, Path.ChangeExtension(name, If(Path.GetExtension(name) = ".bmp", ".dib", Path.GetExtension(name))))
     End Function
 
     ''' <summary>An 8-bit gray BMP (bits per pixel 8) or a 24-bit one, from a pixel function.</summary>
