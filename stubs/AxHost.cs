@@ -112,10 +112,6 @@ namespace System.Windows.Forms
         {
             public ConnectionPointCookie(object source, object sink, Type eventInterface)
             {
-                if (source == null)
-                {
-                    throw new ArgumentNullException(nameof(source));
-                }
             }
 
             public void Disconnect()

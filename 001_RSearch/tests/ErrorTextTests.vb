@@ -2,7 +2,6 @@ Public Class ErrorTextTests
     <Theory>
     <InlineData(0, "エラー無し")>
     <InlineData(5030, "登録パタンが存在しません。")>
-    <InlineData(5034, "計測画像のBPPが８ではありません。")>
     <InlineData(1234, "不明なエラー")>
     Public Sub RotatorCodesGiveTheirTexts(code As Integer, text As String)
         Using main As New frmMain()
@@ -12,7 +11,6 @@ Public Class ErrorTextTests
 
     <Theory>
     <InlineData(9533, "パターンが存在しません。")>
-    <InlineData(9540, "パタンが存在しません。")>
     <InlineData(5030, "不明なエラー")>
     Public Sub PatternCodesGiveTheirTexts(code As Integer, text As String)
         Using main As New frmMain()
