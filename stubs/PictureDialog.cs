@@ -51,7 +51,7 @@ namespace FvxStubs
             Controls.Add(Hint);
             Controls.Add(buttons);
             ClientSize = new Size(Math.Min(Math.Max(Canvas.Width, 300) + 20, 1000), Math.Min(Canvas.Height + 90, 800));
-            FormClosed += (s, e) => picture.Dispose();
+            Disposed += (s, e) => picture.Dispose();
         }
 
         private void Report(MouseEventArgs e, string kind)

@@ -568,6 +568,8 @@ InitDisplay:
         Else
             AxFvxFormRotator1.AssemblyNum = 5
         End If
+        ' 1 tells the caller that every field was sent; each early exit above returns 0.
+        ApplyChanges = 1
     End Function
 
     '実行
@@ -583,7 +585,10 @@ InitDisplay:
         AxFvxDisplayEx1.ClearOverlay()
 
         'パラメータセット
-        ApplyChanges()
+        If ApplyChanges() = 0 Then
+            btnExecute.Enabled = True
+            Exit Sub
+        End If
 
         'パターンセットチェック
         Try
@@ -759,8 +764,9 @@ InitDisplay:
         Try
             pgrpTmp.Clear(-1)
             If intMode = 1 Or intMode = 2 Then
-                ' Parameters are applied again so the edges reflect the current field values.
-                ApplyChanges()
+                ' Parameters are applied again so the edges reflect the current field values; an
+                ' invalid field stops here.
+                If ApplyChanges() = 0 Then Exit Sub
 
                 If intKind = 0 Then
                     AxFvxDisplayEx1.ClearOverlay(1)

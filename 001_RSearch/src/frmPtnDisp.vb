@@ -187,7 +187,7 @@ Public Class frmPtnDisp
 
     End Function
 
-    Private Sub Form_Unload(ByVal Cancel As Integer)
+    Private Sub Form_Unload(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         AxFvxDisplayEx1.DestroyDisplay()
     End Sub
 
@@ -212,6 +212,8 @@ Public Class frmPtnDisp
         strMagnify = Format(dblMagnification, "0.0")
         lblImageScale.Text = "×" & strMagnify
         Call subDisplayResize(dblMagnification)
+        ' The image was drawn anew, so the edges (or the centre mark alone) are drawn again on it.
+        Call chkEdgeDisp_CheckedChanged(sender, e)
 
     End Sub
 End Class

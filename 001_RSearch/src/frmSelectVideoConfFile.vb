@@ -5,9 +5,10 @@ Public Class frmSelectVideoConfFile
         Me.OpenFileDialog1.InitialDirectory = "C:\FAST_FVX\Video_IniFiles"
         Me.OpenFileDialog1.Filter = "ini file(*.ini)|*.ini"
         Me.OpenFileDialog1.DefaultExt = "*.INI"
-        Me.OpenFileDialog1.ShowDialog()
-        ' Only a non-empty name replaces the text, so cancelling the first browse leaves the box
-        ' as it was.
+        ' A cancelled browse leaves the box as it was, and only a non-empty name replaces the text.
+        If Me.OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
         If OpenFileDialog1.FileName.Length > 0 Then
             Me.txtConfFile.Text = OpenFileDialog1.FileName
         End If

@@ -34,7 +34,7 @@ Public Class ConditionTests
 
     ''' <summary>
     ''' Each field out of range gives its own message, and ApplyChanges stops there: the assembly
-    ''' number, set last, keeps its value although 1 is chosen.
+    ''' number, set last, keeps its value although 1 is chosen, and 実行 runs no search.
     ''' </summary>
     <Theory>
     <InlineData("txtSearchNum=0", "パラメータが不正です")>
@@ -67,9 +67,10 @@ Public Class ConditionTests
                     SetText(main, parts(0), parts(1))
                 End If
             Next
-            main.ApplyChanges()
+            main.btnExecute.PerformClick()
             Assert.Equal(message, ui.Messages.Single())
             Assert.Equal(5, main.AxFvxFormRotator1.AssemblyNum)
+            Assert.True(main.btnExecute.Enabled)
         End Using
     End Sub
 

@@ -10,33 +10,80 @@ namespace FVXCOMFORMROTATORLib
     public interface IFvxFormRotator3 : IFvxFormRotator2
     {
         /// <summary>
-        /// In a ComImport interface, declaration order fixes the vtable slots, so members must not
-        /// be reordered or inserted.
+        /// In a ComImport interface, declaration order fixes the vtable slots, so every member of
+        /// IFvxFormRotator2 is restated here in its order, and members must not be reordered or
+        /// inserted.
         /// </summary>
         [DispId(1)]
-        void GetErrReport(out int ErrRep);
+        new void GetErrReport(out int ErrRep);
         [DispId(2)]
-        void SetInspectArea([In, MarshalAs(UnmanagedType.IUnknown)] object pIData);
+        new void SetInspectArea([In, MarshalAs(UnmanagedType.IUnknown)] object pIData);
         [DispId(3)]
-        void GetInspectArea([In, MarshalAs(UnmanagedType.IUnknown)] object pIData);
+        new void GetInspectArea([In, MarshalAs(UnmanagedType.IUnknown)] object pIData);
         [DispId(4)]
-        void SetPattern([In, MarshalAs(UnmanagedType.IUnknown)] object pIFvxPattern);
+        new void SetPattern([In, MarshalAs(UnmanagedType.IUnknown)] object pIFvxPattern);
         [DispId(5)]
-        void Execute([In, MarshalAs(UnmanagedType.IUnknown)] object pIFvxImage, out int nCount);
+        new void Execute([In, MarshalAs(UnmanagedType.IUnknown)] object pIFvxImage, out int nCount);
         [DispId(6)]
-        void GetResult([In] int nIndexNo, [In, MarshalAs(UnmanagedType.IUnknown)] object pIFvResult);
+        new void GetResult([In] int nIndexNo, [In, MarshalAs(UnmanagedType.IUnknown)] object pIFvResult);
+        [DispId(7)]
+        new int InpArea_SX { get; set; }
+        [DispId(8)]
+        new int InpArea_SY { get; set; }
+        [DispId(9)]
+        new int InpArea_EX { get; set; }
+        [DispId(10)]
+        new int InpArea_EY { get; set; }
+        [DispId(11)]
+        new int SearchNum { get; set; }
+        [DispId(12)]
+        new int ScoreThresh { get; set; }
+        [DispId(13)]
+        new MARK_PARAMETER_TYPE MarkType { get; [param: In] set; }
+        [DispId(14)]
+        new COLOR_PARAMETER_TYPE MarkColor { get; [param: In] set; }
+        [DispId(15)]
+        new int AngleMin { get; set; }
+        [DispId(16)]
+        new int AngleMax { get; set; }
+        [DispId(17)]
+        new int ScaleMin { get; set; }
+        [DispId(18)]
+        new int ScaleMax { get; set; }
+        [DispId(19)]
+        new POLARITY_TYPE Polarity { get; [param: In] set; }
+        [DispId(20)]
+        new STD_AUTO_TYPE StdPtnAuto { get; [param: In] set; }
+        [DispId(21)]
+        new int TimeOut { get; set; }
+        [DispId(22)]
+        new int MatchFull { get; set; }
+        [DispId(23)]
+        new int MatchZero { get; set; }
+        [DispId(24)]
+        new int MatchRate { get; set; }
+        [DispId(25)]
+        new int EssThresh { get; set; }
         [DispId(0x1a)]
-        void ShowPropertyPage();
+        new void ShowPropertyPage();
         [DispId(0x65)]
-        void GetDetailedEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
+        new void GetDetailedEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
         [DispId(0x66)]
-        void GetMatchingEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
+        new void GetMatchingEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
+        [DispId(103)]
+        new int EdgeThreshold { get; set; }
+        [DispId(104)]
+        new int MarkProj { get; set; }
+        [DispId(105)]
+        new int EdgeMethod { get; set; }
+        [DispId(106)]
+        new int CrsMethod { get; set; }
         [DispId(0x6b)]
-        void GetPatternError(out int ErrRep);
+        new void GetPatternError(out int ErrRep);
         [DispId(0x6c)]
-        void SetDetailedFlag([In] FORMROTATOR_FLAG_SWITCH Flag);
+        new void SetDetailedFlag([In] FORMROTATOR_FLAG_SWITCH Flag);
         [DispId(0x6d)]
-        FORMROTATOR_FLAG_SWITCH GetDetailedFlag();
+        new FORMROTATOR_FLAG_SWITCH GetDetailedFlag();
         [DispId(201)]
         int AssemblyNum { get; set; }
     }
