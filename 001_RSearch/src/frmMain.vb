@@ -764,9 +764,8 @@ InitDisplay:
         Try
             pgrpTmp.Clear(-1)
             If intMode = 1 Or intMode = 2 Then
-                ' Parameters are applied again so the edges reflect the current field values; an
-                ' invalid field stops here.
-                If ApplyChanges() = 0 Then Exit Sub
+                ' Parameters are applied again so the edges reflect the current field values.
+                ApplyChanges()
 
                 If intKind = 0 Then
                     AxFvxDisplayEx1.ClearOverlay(1)

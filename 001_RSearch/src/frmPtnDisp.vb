@@ -212,8 +212,6 @@ Public Class frmPtnDisp
         strMagnify = Format(dblMagnification, "0.0")
         lblImageScale.Text = "×" & strMagnify
         Call subDisplayResize(dblMagnification)
-        ' The image was drawn anew, so the edges (or the centre mark alone) are drawn again on it.
-        Call chkEdgeDisp_CheckedChanged(sender, e)
 
     End Sub
 End Class
