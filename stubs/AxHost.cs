@@ -1,6 +1,6 @@
 // Stand-in for the ActiveX container System.Windows.Forms.AxHost. Mono's AxHost cannot host ActiveX
 // controls on Linux, so this one creates the control's object the way COM would: from the class in
-// the loaded assemblies whose [Guid] is the wrapper's CLSID. AxFvxFormRotator (002) binds to it.
+// the loaded assemblies whose [Guid] is the wrapper's CLSID. AxFvxFormRotator binds to it.
 using System.ComponentModel;
 using System.Linq;
 using System.Reflection;

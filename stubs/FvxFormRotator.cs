@@ -1,5 +1,5 @@
 // Stand-in for the vision library's shape search control: the COM class behind CLSID
-// 7049204E-DCF0-11D5-8E38-00024404787B, which AxFvxFormRotator (002) creates through the AxHost
+// 7049204E-DCF0-11D5-8E38-00024404787B, which AxFvxFormRotator creates through the AxHost
 // stand-in and drives through IFvxFormRotator3. Its settings are kept and read back; the search
 // itself is in FormSearch.cs.
 using System;
