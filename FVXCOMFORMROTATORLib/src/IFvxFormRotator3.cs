@@ -3,10 +3,10 @@ namespace FVXCOMFORMROTATORLib
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// Flags 4160 mark the interface dual and dispatchable; the GUID must match the registered
+    /// The flags mark the interface dual and dispatchable; the GUID must match the registered
     /// interface ID, or casting the COM object fails.
     /// </summary>
-    [ComImport, TypeLibType(4160), Guid("6F03D14A-C6D1-40D1-9E10-2E86A9E10089")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("6F03D14A-C6D1-40D1-9E10-2E86A9E10089")]
     public interface IFvxFormRotator3 : IFvxFormRotator2
     {
         /// <summary>
@@ -64,11 +64,11 @@ namespace FVXCOMFORMROTATORLib
         new int MatchRate { get; set; }
         [DispId(25)]
         new int EssThresh { get; set; }
-        [DispId(0x1a)]
+        [DispId(26)]
         new void ShowPropertyPage();
-        [DispId(0x65)]
+        [DispId(101)]
         new void GetDetailedEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
-        [DispId(0x66)]
+        [DispId(102)]
         new void GetMatchingEdge([In, MarshalAs(UnmanagedType.IUnknown)] object pPoints);
         [DispId(103)]
         new int EdgeThreshold { get; set; }
@@ -78,11 +78,11 @@ namespace FVXCOMFORMROTATORLib
         new int EdgeMethod { get; set; }
         [DispId(106)]
         new int CrsMethod { get; set; }
-        [DispId(0x6b)]
+        [DispId(107)]
         new void GetPatternError(out int ErrRep);
-        [DispId(0x6c)]
+        [DispId(108)]
         new void SetDetailedFlag([In] FORMROTATOR_FLAG_SWITCH Flag);
-        [DispId(0x6d)]
+        [DispId(109)]
         new FORMROTATOR_FLAG_SWITCH GetDetailedFlag();
         [DispId(201)]
         int AssemblyNum { get; set; }

@@ -23,13 +23,13 @@ namespace FVXCOMFORMROTATORLib
 		void Execute([In, MarshalAs(UnmanagedType.IUnknown)] object pIFvxImage, out int nCount);
 		[DispId(6)]
 		void GetResult(int nIndexNo, [In, MarshalAs(UnmanagedType.IUnknown)] object pIFvResult);
-		[DispId(0x7)]
+		[DispId(7)]
 		int InpArea_SX { get; set; }
-		[DispId(0x8)]
+		[DispId(8)]
 		int InpArea_SY { get; set; }
-		[DispId(0x9)]
+		[DispId(9)]
 		int InpArea_EX { get; set; }
-		[DispId(0xa)]
+		[DispId(10)]
 		int InpArea_EY { get; set; }
 		[DispId(11)]
 		int SearchNum { get; set; }
@@ -41,27 +41,27 @@ namespace FVXCOMFORMROTATORLib
 		COLOR_PARAMETER_TYPE MarkColor { get; [param: In] set; }
 		[DispId(15)]
 		int AngleMin { get; set; }
-		[DispId(0x10)]
+		[DispId(16)]
 		int AngleMax { get; set; }
-		[DispId(0x11)]
+		[DispId(17)]
 		int ScaleMin { get; set; }
-		[DispId(0x12)]
+		[DispId(18)]
 		int ScaleMax { get; set; }
-		[DispId(0x13)]
+		[DispId(19)]
 		POLARITY_TYPE Polarity { get; [param: In] set; }
 		[DispId(20)]
 		STD_AUTO_TYPE StdPtnAuto { get; [param: In] set; }
-		[DispId(0x15)]
+		[DispId(21)]
 		int TimeOut { get; set; }
-		[DispId(0x16)]
+		[DispId(22)]
 		int MatchFull { get; set; }
-		[DispId(0x17)]
+		[DispId(23)]
 		int MatchZero { get; set; }
-		[DispId(0x18)]
+		[DispId(24)]
 		int MatchRate { get; set; }
-		[DispId(0x19)]
+		[DispId(25)]
 		int EssThresh { get; set; }
-		[DispId(0x1a)]
+		[DispId(26)]
 		void ShowPropertyPage();
 	}
 }
