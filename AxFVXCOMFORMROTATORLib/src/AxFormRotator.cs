@@ -575,8 +575,7 @@ namespace AxFVXCOMFORMROTATORLib {
             if ((this.ocx == null)) {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("GetDetailedFlag", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            FVXCOMFORMROTATORLib.FORMROTATOR_FLAG_SWITCH _retVal = this.ocx.GetDetailedFlag();
-            return _retVal;
+            return this.ocx.GetDetailedFlag();
         }
         
         /// <summary>

@@ -20,9 +20,9 @@ Public Class frmMain
 
         'setup ui
         '  strat condition
-        cmbPolarity.Items.Add("同一極性")
         ' The item order in each list here is its setting value. ApplyChanges casts SelectedIndex
         ' straight to the rotator's enum, so adding or reordering items changes what is sent.
+        cmbPolarity.Items.Add("同一極性")
         cmbPolarity.Items.Add("逆極性")
         cmbPolarity.Items.Add("両極性")
         cmbPolarity.SelectedIndex = 0
@@ -412,7 +412,7 @@ InitDisplay:
         Dim intWork1, intWork2 As Integer
 
         'サーチ数
-        If int32.TryParse(txtSearchNum.Text, intValue) = False Or intValue < 1 Then
+        If Int32.TryParse(txtSearchNum.Text, intValue) = False Or intValue < 1 Then
             MsgBox("パラメータが不正です", MsgBoxStyle.Exclamation, "エラー")
             Exit Function
         Else
@@ -420,7 +420,7 @@ InitDisplay:
         End If
 
         '判定閾値
-        If int32.TryParse(txtThreshold.Text, intValue) = False Or intValue < 10 Or intValue > 100 Then
+        If Int32.TryParse(txtThreshold.Text, intValue) = False Or intValue < 10 Or intValue > 100 Then
             MsgBox("判定閾値は 10～100 の間で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         Else
@@ -428,11 +428,11 @@ InitDisplay:
         End If
 
         '回転角範囲(度)
-        If int32.TryParse(txtAngleMin.Text, intWork1) = False Or intWork1 < -360 Or intWork1 > 360 Then
+        If Int32.TryParse(txtAngleMin.Text, intWork1) = False Or intWork1 < -360 Or intWork1 > 360 Then
             MsgBox("最小角度は -360°～ 360°の範囲で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
-        If int32.TryParse(txtAngleMax.Text, intWork2) = False Or intWork2 < 0 Or intWork2 > 360 Then
+        If Int32.TryParse(txtAngleMax.Text, intWork2) = False Or intWork2 < 0 Or intWork2 > 360 Then
             MsgBox("最大角度は 0°～ 360°の範囲で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
@@ -450,11 +450,11 @@ InitDisplay:
         End If
 
         'スケール
-        If int32.TryParse(txtScaleMin.Text, intWork1) = False Or intWork1 < 1 Then
+        If Int32.TryParse(txtScaleMin.Text, intWork1) = False Or intWork1 < 1 Then
             MsgBox("最小スケールは 1以上の数値を入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
-        If int32.TryParse(txtScaleMax.Text, intWork2) = False Or intWork2 < 1 Then
+        If Int32.TryParse(txtScaleMax.Text, intWork2) = False Or intWork2 < 1 Then
             MsgBox("最大スケールは 1以上の数値を入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
@@ -483,7 +483,7 @@ InitDisplay:
             CType(cmbMarkColor.SelectedIndex, FVXCOMFORMROTATORLib.COLOR_PARAMETER_TYPE)
 
         'タイムアウト
-        If int32.TryParse(txtTimeOut.Text, intValue) = False Or intValue < 0 Then
+        If Int32.TryParse(txtTimeOut.Text, intValue) = False Or intValue < 0 Then
             MsgBox("タイムアウトは 0以上の値を入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         Else
@@ -493,7 +493,7 @@ InitDisplay:
         AxFvxFormRotator1.SetInspectArea(m_ExeRegion)
 
         '不可欠領域スコア
-        If int32.TryParse(txtEssThresh.Text, intValue) = False Or intValue < 1 Or intValue > 100 Then
+        If Int32.TryParse(txtEssThresh.Text, intValue) = False Or intValue < 1 Or intValue > 100 Then
             MsgBox("不可欠領域スコアは 1～100 の間で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         Else
@@ -509,12 +509,12 @@ InitDisplay:
         End If
 
         '満点しきい値
-        If int32.TryParse(txtMatchFull.Text, intWork1) = False Or intWork1 < 0 Or intWork1 > 89 Then
+        If Int32.TryParse(txtMatchFull.Text, intWork1) = False Or intWork1 < 0 Or intWork1 > 89 Then
             MsgBox("満点しきい値は 0～89 の間で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
         '零点しきい値
-        If int32.TryParse(txtMatchZero.Text, intWork2) = False Or intWork2 < 1 Or intWork2 > 90 Then
+        If Int32.TryParse(txtMatchZero.Text, intWork2) = False Or intWork2 < 1 Or intWork2 > 90 Then
             MsgBox("零点しきい値は 1～90 の間で入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         End If
@@ -529,7 +529,7 @@ InitDisplay:
         End If
 
         'コントラストしきい値
-        If int32.TryParse(txtMatchRate.Text, intValue) = False Or intValue < 0 Then
+        If Int32.TryParse(txtMatchRate.Text, intValue) = False Or intValue < 0 Then
             MsgBox("コントラストしきい値は 0 以上の値を入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
             Exit Function
         Else
@@ -537,14 +537,14 @@ InitDisplay:
         End If
 
         '探索アルゴリズム手法
-        AxFvxFormRotator1.CrsMethod = CType(cmbCrsMethod.SelectedIndex, Integer)
+        AxFvxFormRotator1.CrsMethod = cmbCrsMethod.SelectedIndex
 
         '閾値（エッジ）
         If chkEdgeThresholdAuto.Checked Then
             ' -1 selects automatic edge threshold.
             AxFvxFormRotator1.EdgeThreshold = -1
         Else
-            If int32.TryParse(txtEdgeThreshold.Text, intValue) = False Or intValue < 0 Or intValue > 255 Then
+            If Int32.TryParse(txtEdgeThreshold.Text, intValue) = False Or intValue < 0 Or intValue > 255 Then
                 MsgBox("エッジ取得しきい値は 0～255の値を入力してください", MsgBoxStyle.OkOnly, "パラメータエラー")
                 Exit Function
             Else
@@ -553,7 +553,7 @@ InitDisplay:
         End If 'チェックボックスの確認が完了
 
         'エッジ取得方法
-        AxFvxFormRotator1.EdgeMethod = CType(cmbEdgeMethod.SelectedIndex, Integer)
+        AxFvxFormRotator1.EdgeMethod = cmbEdgeMethod.SelectedIndex
 
         'アセンブリ数
         If cmbAssemblyNum.Text = "1" Then

@@ -89,7 +89,7 @@ Public Class frmPtnDisp
         Dim iFrameNo As Integer
 
         ' The pen is set to blue before frmMain draws the edges.
-        AxFvxDisplayEx1.PenColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(255, Byte), Integer))
+        AxFvxDisplayEx1.PenColor = System.Drawing.Color.FromArgb(0, 0, 255)
         iFrameNo = 1  'ダミー
         ' 2 shows edges and 0 hides them; the frame number is a fixed placeholder.
         If chkEdgeDisp.Checked = True Then
@@ -155,7 +155,6 @@ Public Class frmPtnDisp
         '        dblYPos     :十字カーソルのY座標(mm単位)
         '戻値     なし
         Dim LineSeg As New FVDATASLib.FvLineSegment
-        Dim lRC As Integer
 
         With LineSeg
             .xs = dblXPos - 5
@@ -163,7 +162,7 @@ Public Class frmPtnDisp
             .xe = dblXPos + 5
             .ye = dblYPos + 5
         End With
-        lRC = AxFvxDisplayEx1.DrawData(0, LineSeg)
+        AxFvxDisplayEx1.DrawData(0, LineSeg)
 
         With LineSeg
             .xs = dblXPos + 5
@@ -171,7 +170,7 @@ Public Class frmPtnDisp
             .xe = dblXPos - 5
             .ye = dblYPos + 5
         End With
-        lRC = AxFvxDisplayEx1.DrawData(0, LineSeg)
+        AxFvxDisplayEx1.DrawData(0, LineSeg)
     End Sub
 
     ''' <summary>
