@@ -11,8 +11,6 @@ Public Class frmPtnDisp
     ''' </summary>
     Private Sub FrmPtnDisp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dblMagnification As Double
-        Dim intParentWidth As Integer
-        Dim intParentHeight As Integer
 
         'FVX版表示コントロール作成
         Call AxFvxDisplayEx1.CreateDisplay()
@@ -27,12 +25,10 @@ Public Class frmPtnDisp
         Call Me.subEdgeDataDisp() 'Edge表示オプションによるエッジデータ表示
 
         '   表示
-        intParentWidth = Me.Width
-        intParentHeight = Me.Height
         ' The window is placed using its own size after subDisplayResize, so the offset grows with
         ' the zoom.
-        Me.Left = frmMain.Left + (intParentWidth / 4) + frmMain.AxFvxDisplayEx1.Left
-        Me.Top = frmMain.Top + (intParentHeight / 2) + frmMain.AxFvxDisplayEx1.Top
+        Me.Left = frmMain.Left + (Me.Width / 4) + frmMain.AxFvxDisplayEx1.Left
+        Me.Top = frmMain.Top + (Me.Height / 2) + frmMain.AxFvxDisplayEx1.Top
 
         ' Designer state is unchecked, so this raises CheckedChanged, which draws the edges once
         ' more after the form is positioned.
